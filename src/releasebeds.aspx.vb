@@ -179,7 +179,7 @@ Partial Class NS_ReleaseBeds
         dt = objbll.RetrieveparamData(Session("HoCode"))
 
         intocccount = 0
-        _genFun.ConvertToDate(txtOccuppiedDate.Value, bedAllocationDto.OccupyDate, "dd/MM/yyyy hh:mm:ss tt")
+        Me.ConvertToDate(txtOccuppiedDate.Value, bedAllocationDto.OccupyDate, "dd/MM/yyyy hh:mm:ss tt")
         msg = objInPatientBll.CheckOccupDate(bedAllocationDto.OccupyDate, Div_IP_Number.InnerText)
         Select Case msg
             Case "LG"
@@ -204,7 +204,7 @@ Partial Class NS_ReleaseBeds
         currentDT = objInPatientBll1.GetCurrentDate()
         If currentDT.Rows.Count > 0 Then
             If Not IsDBNull(currentDT.Rows(0).Item("CurrentDate")) Then
-                _genFun.ConvertToDate(currentDT.Rows(0).Item("CurrentDate"), currentDate, "dd/MM/yyyy hh:mm:ss tt")
+                Me.ConvertToDate(currentDT.Rows(0).Item("CurrentDate"), currentDate, "dd/MM/yyyy hh:mm:ss tt")
                 If bedAllocationDto.OccupyDate > currentDate Then
                     _genFun.RunScript(Me, "ShowError('Warning', 'Release date cannot be greater than current date & time')", False)
                     btSave.Enabled = True

@@ -7,6 +7,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
 Public Class ns_releasebeds_aspx
     Inherits Global.NS_ReleaseBeds
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
 
@@ -227,7 +228,7 @@ Public Class ns_releasebeds_aspx
         Me.UpdatePanel1 = ctrl
         ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control3))
         ctrl.ID = "UpdatePanel1"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:100%")
+        If TypeOf ctrl Is IAttributeAccessor Then CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:100%")
         Return ctrl
     End Function
 
@@ -840,7 +841,7 @@ Public Class ns_releasebeds_aspx
         Me.UpdatePanel2 = ctrl
         ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control4))
         ctrl.ID = "UpdatePanel2"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:100%")
+        If TypeOf ctrl Is IAttributeAccessor Then CType(ctrl, IAttributeAccessor).SetAttribute("style", "width:100%")
         Return ctrl
     End Function
 

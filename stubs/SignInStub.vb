@@ -1,0 +1,32 @@
+' STAND-IN for the larger program's sign-in, which is not rebuilt here. An HTTP module that, on a
+' request whose session is still empty, fills the session values that the sign-in would set: the
+' user and the hospital from web.config's settings, and DsSys's Category and Room tables from the
+' database (each name in column 0, the id in CAT_DESC / RMG_DESC, as the bed list page reads them).
+Public Class SignInStub
+    Implements IHttpModule
+
+    Public Sub Init(ByVal app As HttpApplication) Implements IHttpModule.Init
+        AddHandler app.PostAcquireRequestState, AddressOf FillSession
+    End Sub
+
+    Private Sub FillSession(ByVal sender As Object, ByVal e As EventArgs)
+        Dim session As SessionState.HttpSessionState = HttpContext.Current.Session
+        If session Is Nothing OrElse session("UserCode") IsNot Nothing Then Return
+        For Each key As String In {"HoCode", "UserCode", "USER_ID", "CAT_ID", "RMG_SLNO", "RMC_SLNO"}
+            session(key) = ConfigurationManager.AppSettings(key)
+        Next
+        Dim conn As String = New PageBase().Connstring
+        Dim dsSys As New DataSet
+        dsSys.Tables.Add(Db.GetTable(conn, Nothing, "SELECT cat_name, cat_id::text AS cat_desc FROM room_category"))
+        dsSys.Tables(0).TableName = "Category"
+        dsSys.Tables.Add(Db.GetTable(conn, Nothing, "SELECT rmg_name, rmg_slno::text AS rmg_desc FROM room_group"))
+        dsSys.Tables(1).TableName = "Room"
+        session("DsSys") = dsSys
+        If GlobalSettings.ApplicationName.ToUpper = "CAREMANAGEMENT" Then
+            session("USER_INFO") = New DatamateFx40.Mediware.CAS.Domain.User
+        End If
+    End Sub
+
+    Public Sub Dispose() Implements IHttpModule.Dispose
+    End Sub
+End Class
