@@ -482,7 +482,7 @@ Partial Class NS_ReleaseBeds
 
                     If bystandercountPBed > 1 Then
                         RunScript("$('#div_stopDietBook').show();$('#imgBtn_StopDiet').show();")
-                        RunScript("$('input[type='checkbox'][class^=ck-buttonBoxbystander]').css('border', '1px solid red');")
+                        RunScript("$('input[type=checkbox][class^=ck-buttonBoxbystander]').css('border', '1px solid red');")
                         btSave.Enabled = True
                         Exit Sub
                     End If
