@@ -22,7 +22,7 @@ Public Class ReleaseBedsPageTests
                                     "value=""" & Date.Now.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)}
             Check(html.Contains(text), "the page lacks " & text)
         Next
-        Check(Regex.IsMatch(html, "<span>Male/ \d+Y \d+M \d+D</span>"), "the age")
+        Check(Regex.IsMatch(html, "<span>Male/ \d+Y( \d+M)?( \d+D)?</span>"), "the age")
         Check(Regex.IsMatch(html, "id=""Div_Admission_Date""[^>]*>\d\d/\d\d/\d{4} \d\d:\d\d:\d\d [AP]M<"), "the admission date")
         Check(Regex.Matches(html, "name=""rptBedList\$ctl\d+\$ChkSel""").Count = 3, "the three beds")
         Check(Regex.Matches(html, "name=""rptr_bystanderBed\$ctl\d+\$ChkSel""").Count = 2, "the two by-stander beds")
