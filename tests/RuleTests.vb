@@ -46,7 +46,7 @@ Public Class RuleTests
     Public Sub SaveBedReleaseMovesThePatientIntoTheChosenBedOnly()
         Check(_bll.SaveBedRelease(New List(Of BedAllocationDto) From {Bed(4, "P")}, "Y", Nothing), "saved")
         Check(Occupants() = "B- B-", "two by-stander beds and none chosen: nobody moves")
-        Exec(IO.File.ReadAllText(IO.Path.Combine(Root, "src", "App_Data", "sample.sql")))
+        LoadSample()
         Check(_bll.SaveBedRelease(New List(Of BedAllocationDto) From {Bed(4, "P")}, "Y", New BedAllocationDto With {.BedNo = 5}), "saved")
         Check(Occupants() = "P- B-" AndAlso Exec("SELECT ipc_bed FROM bed_occupancy WHERE rm_slno = 4").ToString() = "Y", "into the chosen bed, the flag stored")
     End Sub

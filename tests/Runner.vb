@@ -11,7 +11,7 @@ Module Runner
         Dim passed As Integer = 0, failed As Integer = 0
         For Each t As Type In GetType(Runner).Assembly.GetTypes().Where(Function(x) x.Name.EndsWith("Tests"))
             For Each m As MethodInfo In t.GetMethods(BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
-                Exec(IO.File.ReadAllText(IO.Path.Combine(Root, "src", "App_Data", "sample.sql")))
+                LoadSample()
                 Try
                     m.Invoke(Activator.CreateInstance(t), Nothing)
                     passed += 1
@@ -25,6 +25,11 @@ Module Runner
         Console.WriteLine(passed & " passed, " & failed & " failed")
         Return If(failed = 0, 0, 1)
     End Function
+
+    ''' <summary>Lays the sample rows anew.</summary>
+    Public Sub LoadSample()
+        Exec(IO.File.ReadAllText(IO.Path.Combine(Root, "src", "App_Data", "sample.sql")))
+    End Sub
 
     Public Sub Check(ByVal condition As Boolean, ByVal what As String)
         If Not condition Then Throw New Exception(what)
