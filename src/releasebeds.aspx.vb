@@ -62,7 +62,7 @@ Partial Class NS_ReleaseBeds
                     PatientInfo &= dtPatientInfo.Rows(0).Item("PTN_DAYAGE") & "D"
                 End If
 
-                Div_Patient_Name.InnerHtml = Patient_Name + "&nbsp;,&nbsp;  " & "<span>" & PatientInfo & "</span>"
+                Div_Patient_Name.InnerHtml = HttpUtility.HtmlEncode(Patient_Name) + "&nbsp;,&nbsp;  " & "<span>" & PatientInfo & "</span>"
 
             End If
             Dim gen As New GenFunction()
@@ -149,7 +149,7 @@ Partial Class NS_ReleaseBeds
         btSave.Enabled = False
         Dim objInPatientBll As New InPatientBLL
         Dim objInPatientBll1 As InPatientBLL
-        Dim result As Boolean = True
+        Dim result As Boolean = False
         Dim bedList As New List(Of BedAllocationDto)
         Dim bedAllocationDto As New BedAllocationDto
         Dim patBystanderStr As String = ""
@@ -273,8 +273,8 @@ Partial Class NS_ReleaseBeds
                         End If
 
                         Dim strGetByStander As String = "By Stander"
-                        intocccount = 0
                         If bedAllocationDto.AllocationType = "P" Then
+                            intocccount = 0
 
 
                             Dim j As Integer

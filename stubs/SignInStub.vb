@@ -1,7 +1,7 @@
 ' STAND-IN for the larger program's sign-in, which is not rebuilt here. An HTTP module that, on a
 ' request whose session is still empty, fills the session values that the sign-in would set: the
 ' user and the hospital from web.config's settings, and DsSys's Category and Room tables from the
-' database (each name in column 0, the id in CAT_DESC / RMG_DESC, as the bed list page reads them).
+' database (each description in column 0, then the id).
 Public Class SignInStub
     Implements IHttpModule
 
@@ -17,9 +17,9 @@ Public Class SignInStub
         Next
         Dim conn As String = New PageBase().Connstring
         Dim dsSys As New DataSet
-        dsSys.Tables.Add(Db.GetTable(conn, Nothing, "SELECT cat_name, cat_id::text AS cat_desc FROM room_category"))
+        dsSys.Tables.Add(Db.GetTable(conn, Nothing, "SELECT cat_name AS cat_desc, cat_id FROM room_category"))
         dsSys.Tables(0).TableName = "Category"
-        dsSys.Tables.Add(Db.GetTable(conn, Nothing, "SELECT rmg_name, rmg_slno::text AS rmg_desc FROM room_group"))
+        dsSys.Tables.Add(Db.GetTable(conn, Nothing, "SELECT rmg_name AS rmg_desc, rmg_slno FROM room_group"))
         dsSys.Tables(1).TableName = "Room"
         session("DsSys") = dsSys
         If GlobalSettings.ApplicationName.ToUpper = "CAREMANAGEMENT" Then

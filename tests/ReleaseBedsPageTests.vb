@@ -27,6 +27,8 @@ Public Class ReleaseBedsPageTests
         Check(Regex.Matches(html, "name=""rptBedList\$ctl\d+\$ChkSel""").Count = 3, "the three beds")
         Check(Regex.Matches(html, "name=""rptr_bystanderBed\$ctl\d+\$ChkSel""").Count = 2, "the two by-stander beds")
         Check(Not html.Contains("No extra bed"), "no warning")
+        Exec("UPDATE patient SET ptc_ptname = 'RAVI KUMAR <JR>' WHERE pt_no = 'P003'")
+        Check(OpenPatient(3).Contains(">Ravi Kumar &lt;Jr&gt;&nbsp;,"), "the name shown as text")
     End Sub
 
     Public Sub OneBedWarnsAndDisablesRelease()
@@ -60,6 +62,8 @@ Public Class ReleaseBedsPageTests
         Dim html As String = _browser.PostBack("btSave", "txtOccuppiedDate", Hours(0))
         Check(html.Contains("ShowError('Warning','Please Select The Bed To Release')") AndAlso html.Contains("_ChkSel_1').css('border','1px solid red')"), "nothing checked")
         Check(Not Released(3), "nothing released")
+        Exec("INSERT INTO hospital_param VALUES ('H2', 'Y', 48); UPDATE ip_admission SET ho_code = 'H2'; DELETE FROM hospital_param WHERE ho_code = 'H1'")
+        Check(_browser.PostBack("btSave", "rptBedList$ctl02$ChkSel", "on", "txtOccuppiedDate", Hours(0)).Contains("There is an Error") AndAlso Not Released(3), "no settings for the hospital")
     End Sub
 
     Public Sub BedReleasedMeanwhile()
@@ -80,6 +84,7 @@ Public Class ReleaseBedsPageTests
         OpenPatient(3)
         Check(_browser.PostBack("stopDietList", "rptBedList$ctl01$ChkSel", "on").Contains("$('#div_stopDietBook').show();"), "checking the patient's bed opens the popup")
         Check(_browser.PostBack("btSave", "rptBedList$ctl01$ChkSel", "on").Contains("PopupDietStop();") AndAlso Not Released(4), "Release asks which bed")
+        Check(_browser.PostBack("btSave", "rptBedList$ctl01$ChkSel", "on", "rptBedList$ctl03$ChkSel", "on").Contains("PopupDietStop();") AndAlso Not Released(4), "also with a by-stander bed checked after it")
         Dim html As String = _browser.PostBack("btSave", "rptBedList$ctl01$ChkSel", "on", "Hid_Bed_Code", "6", "Hid_Room_Type", "GW", "Hid_Room_Category", "1")
         Check(html.Contains("Bed Released Successfully") AndAlso Released(4), "released once chosen")
         Check(Exec("SELECT string_agg(rmc_occupby, '' ORDER BY rm_slno) FROM bed_occupancy WHERE rm_slno IN (5, 6)").ToString() = "BP", "the patient in the chosen bed")

@@ -55,9 +55,9 @@ Partial Class ns_releasebeds
             dsMainSys = HttpContext.Current.Session.Item("DsSys")
             Currentcategoryid = HttpContext.Current.Session.Item("CAT_ID")
             ' The Select must match at least one row; an empty result makes the (0) index throw.
-            currentcatname = dsMainSys.Tables("Category").Select("CAT_DESC ='" & Currentcategoryid & "'")(0).Item(0)
+            currentcatname = dsMainSys.Tables("Category").Select("CAT_ID ='" & Currentcategoryid & "'")(0).Item(0)
             Currentroomid = HttpContext.Current.Session.Item("RMG_SLNO")
-            currentroomname = dsMainSys.Tables("Room").Select("RMG_DESC ='" & Currentroomid & "'")(0).Item(0)
+            currentroomname = dsMainSys.Tables("Room").Select("RMG_SLNO ='" & Currentroomid & "'")(0).Item(0)
             USERROOMSTATUS(Currentroomid, Currentcategoryid)
             ' A missing "id" converts to 0; a non-numeric one throws on the implicit conversion to
             ' Integer.
