@@ -18,6 +18,7 @@ su postgres -c "psql -qtc \"SELECT 1 FROM pg_roles WHERE rolname = 'ward'\"" | g
 PGPASSWORD=ward psql -h localhost -U ward ward -q -v ON_ERROR_STOP=1 -f src/App_Data/schema.sql -f src/App_Data/sample.sql 2>/dev/null
 
 pkill -f fastcgi-mono-server4 || true
+while pgrep -f fastcgi-mono-server4 >/dev/null; do sleep 1; done
 [ -f /tmp/ward-nginx.pid ] && nginx -p "$PWD" -c conf/nginx.conf -s stop 2>/dev/null || true
 nohup fastcgi-mono-server4 /applications=/:"$PWD/src" /socket=tcp:127.0.0.1:9000 >/tmp/ward-mono.log 2>&1 &
 nginx -p "$PWD" -c conf/nginx.conf
