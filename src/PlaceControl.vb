@@ -17,9 +17,8 @@ Public Module PlaceControl
         Dim Higncell4 As HtmlGenericControl
         Dim ChkCellcls As HtmlGenericControl
         Dim k As Integer = _DtList.Rows.Count - 1
-        ' Step is evaluated once while InitLoc is 0, so it is 1. With no rows k is -1 and the loop
-        ' body never runs.
-        For InitLoc = EndLoc To k Step InitLoc + 1
+        ' With no rows k is -1 and the loop body never runs.
+        For InitLoc = EndLoc To k
             Hignrow = New HtmlGenericControl("tr")
             Hignrow.Attributes.Add("style", "background-color:#F7F7F7;")
             Higncell = New HtmlGenericControl("td")
