@@ -52,7 +52,6 @@ Partial Class ns_releasebeds
         ' values below stay at their defaults.
         If Not IsPostBack Then
             dsMainSys = HttpContext.Current.Session.Item("DsSys")
-            dsMainSys = HttpContext.Current.Session.Item("DsSys")
             Currentcategoryid = HttpContext.Current.Session.Item("CAT_ID")
             ' The Select must match at least one row; an empty result makes the (0) index throw.
             currentcatname = dsMainSys.Tables("Category").Select("CAT_ID ='" & Currentcategoryid & "'")(0).Item(0)
