@@ -65,14 +65,10 @@ Partial Class NS_ReleaseBeds
                 Div_Patient_Name.InnerHtml = HttpUtility.HtmlEncode(Patient_Name) + "&nbsp;,&nbsp;  " & "<span>" & PatientInfo & "</span>"
 
             End If
-            Dim gen As New GenFunction()
             If (Ward.Length > 0) Then
-                Dim dateClass As New DateTime()
-                Dim notExists As Boolean = False
-
                 dtPatientBedInfo = objInPatientBll.GetPatientBedInfoById(Ward, "")
                 AdmitDate = dtPatientBedInfo.Rows(0).Item("Admission_Date")
-                Div_Admission_Date.InnerText = gen.GetDateString(CDate(dtPatientBedInfo.Rows(0).Item("Admission_Date")), "dd/MM/yyyy hh:mm:ss tt")
+                Div_Admission_Date.InnerText = _genFun.GetDateString(CDate(dtPatientBedInfo.Rows(0).Item("Admission_Date")), "dd/MM/yyyy hh:mm:ss tt")
 
                 AdmittingDoctor = CStr(dtPatientBedInfo.Rows(0).Item("Doctor_Name"))
                 Div_Doctor_Name.InnerText = "Dr. " & AdmittingDoctor
@@ -98,9 +94,8 @@ Partial Class NS_ReleaseBeds
             End If
         Catch ex As Exception
             Dim smessage As String
-            Dim execp As New GenFunction()
             smessage = "Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " ," & " Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl
-            execp.AddToLogFile(smessage, ex, "", "")
+            _genFun.AddToLogFile(smessage, ex, "", "")
         End Try
     End Sub
 
@@ -109,10 +104,9 @@ Partial Class NS_ReleaseBeds
         Dim objInPatientBll As New InPatientBLL
         Dim PatientNo As String = ""
         PatientNo = Div_IP_Number.InnerText
-        Dim objInPatientBll1 As New InPatientBLL
         dt = New DataTable
         Dim hoCode As String
-        hoCode = objInPatientBll1.VaildateIpNumberDuplication(Request("Pt_No"), Session("HoCode").ToString().Trim())
+        hoCode = objInPatientBll.VaildateIpNumberDuplication(Request("Pt_No"), Session("HoCode").ToString().Trim())
         If (hoCode = "True") Then
             dt = objInPatientBll.GetBedDetailsOfPatientByIpNo(PatientNo)
 
@@ -148,7 +142,6 @@ Partial Class NS_ReleaseBeds
     Private Sub SaveBedRelease()
         btSave.Enabled = False
         Dim objInPatientBll As New InPatientBLL
-        Dim objInPatientBll1 As InPatientBLL
         Dim result As Boolean = False
         Dim bedList As New List(Of BedAllocationDto)
         Dim bedAllocationDto As New BedAllocationDto
@@ -163,10 +156,8 @@ Partial Class NS_ReleaseBeds
         Dim intocccount As Integer
         Dim currentDate As New DateTime
         Dim currentDT As New DataTable
-        objInPatientBll1 = New InPatientBLL()
         chkdiet = New HtmlInputCheckBox()
         Dim lblbedno As New Label()
-        Dim divbedstatus As New HtmlGenericControl()
         Dim lblallocateddate As New Label()
         Dim roomcate As HtmlInputHidden
         Dim pkValue As HtmlInputHidden
@@ -201,7 +192,7 @@ Partial Class NS_ReleaseBeds
         End Select
 
         '' Checking Occuppied Date Greater Than Current DateTime
-        currentDT = objInPatientBll1.GetCurrentDate()
+        currentDT = objInPatientBll.GetCurrentDate()
         If currentDT.Rows.Count > 0 Then
             If Not IsDBNull(currentDT.Rows(0).Item("CurrentDate")) Then
                 Me.ConvertToDate(currentDT.Rows(0).Item("CurrentDate"), currentDate, "dd/MM/yyyy hh:mm:ss tt")
@@ -217,7 +208,6 @@ Partial Class NS_ReleaseBeds
 
             chkdiet = CType(rptBedList.Items(i).FindControl("ChkSel"), HtmlInputCheckBox)
             lblbedno = CType(rptBedList.Items(i).FindControl("lblbedno"), Label)
-            divbedstatus = CType(rptBedList.Items(i).FindControl("lblallocatedfor"), HtmlGenericControl)
             lblallocateddate = CType(rptBedList.Items(i).FindControl("lblallocateddate"), Label)
             roomcate = CType(rptBedList.Items(i).FindControl("Hid_Room_Category"), HtmlInputHidden)
             roomType = CType(rptBedList.Items(i).FindControl("Hid_Room_Type"), HtmlInputHidden)
@@ -386,7 +376,6 @@ Partial Class NS_ReleaseBeds
         End If
     End Sub
     Private Sub ShowMessage(ByVal sMessage As String, Optional ByVal bAutoHide As Boolean = True)
-        Dim gen As New GenFunction()
         Dim sScript As String
 
         If sMessage = "" Then
@@ -398,7 +387,7 @@ Partial Class NS_ReleaseBeds
             End If
         End If
 
-        gen.RunScript(Me, sScript, False)
+        _genFun.RunScript(Me, sScript, False)
     End Sub
     Public Function ConvertToDate(ByVal sDate As String, ByRef dReturnDate As Date, Optional ByVal sDateFormat As String = "dd/MM/yyyy hh:mm:ss tt") As Boolean
         Try
@@ -426,7 +415,6 @@ Partial Class NS_ReleaseBeds
         End Try
     End Function
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim _genFun As New GenFunction()
         _genFun.CheckSession()
         LoadPatientInfo()
         If Not IsPostBack Then
@@ -453,7 +441,6 @@ Partial Class NS_ReleaseBeds
 
 
     Protected Sub stopDietList_ServerClick(sender As Object, e As EventArgs) Handles stopDietList.ServerClick
-        Dim _genFun As New GenFunction()
         Dim chkdiet As HtmlInputCheckBox
         Dim i As Integer = 0
         btSave.Enabled = False
