@@ -152,11 +152,11 @@ Partial Class NS_ReleaseBeds
         Dim allocatedDate As String = ""
 
         Dim msg As String
-        Dim chkdiet As HtmlInputCheckBox
+        Dim chkSel As HtmlInputCheckBox
         Dim intocccount As Integer
         Dim currentDate As New DateTime
         Dim currentDT As New DataTable
-        chkdiet = New HtmlInputCheckBox()
+        chkSel = New HtmlInputCheckBox()
         Dim lblbedno As New Label()
         Dim lblallocateddate As New Label()
         Dim roomcate As HtmlInputHidden
@@ -206,14 +206,14 @@ Partial Class NS_ReleaseBeds
 
         For i As Integer = 0 To rptBedList.Items.Count - 1
 
-            chkdiet = CType(rptBedList.Items(i).FindControl("ChkSel"), HtmlInputCheckBox)
+            chkSel = CType(rptBedList.Items(i).FindControl("ChkSel"), HtmlInputCheckBox)
             lblbedno = CType(rptBedList.Items(i).FindControl("lblbedno"), Label)
             lblallocateddate = CType(rptBedList.Items(i).FindControl("lblallocateddate"), Label)
             roomcate = CType(rptBedList.Items(i).FindControl("Hid_Room_Category"), HtmlInputHidden)
             roomType = CType(rptBedList.Items(i).FindControl("Hid_Room_Type"), HtmlInputHidden)
             pkValue = CType(rptBedList.Items(i).FindControl("Hid_pkCode"), HtmlInputHidden)
 
-            If chkdiet.Checked = True Then
+            If chkSel.Checked = True Then
                 crntBedSt = objInPatientBll.GetCrntBedStatus(Div_IP_Number.InnerText, lblbedno.Attributes("data-currbed"), CType(rptBedList.Items(i).FindControl("hidlblallocatedfor"), HtmlInputHidden).Value.Trim(), CType(rptBedList.Items(i).FindControl("hidChkSel"), HtmlInputHidden).Value.Trim())
 
 
@@ -313,8 +313,8 @@ Partial Class NS_ReleaseBeds
             _genFun.RunScript(Me, "ShowError('Warning','Please Select The Bed To Release')", False)
             btSave.Enabled = True
             For i As Integer = 0 To rptBedList.Items.Count - 1
-                chkdiet = CType(rptBedList.Items(i).FindControl("ChkSel"), HtmlInputCheckBox)
-                Dim chkID As String = chkdiet.ClientID
+                chkSel = CType(rptBedList.Items(i).FindControl("ChkSel"), HtmlInputCheckBox)
+                Dim chkID As String = chkSel.ClientID
                 _genFun.RunScript(Me, "$('#" & chkID & "').css('border','1px solid red')", False)
 
             Next
@@ -441,16 +441,16 @@ Partial Class NS_ReleaseBeds
 
 
     Protected Sub stopDietList_ServerClick(sender As Object, e As EventArgs) Handles stopDietList.ServerClick
-        Dim chkdiet As HtmlInputCheckBox
+        Dim chkSel As HtmlInputCheckBox
         Dim i As Integer = 0
         btSave.Enabled = False
         Dim allocatdfor As String = ""
-        chkdiet = New HtmlInputCheckBox()
+        chkSel = New HtmlInputCheckBox()
         Dim allocationFor As New HtmlGenericControl("label")
         For i = 0 To rptBedList.Items.Count - 1
 
-            chkdiet = CType(rptBedList.Items(i).FindControl("ChkSel"), HtmlInputCheckBox)
-            If chkdiet.Checked = True Then
+            chkSel = CType(rptBedList.Items(i).FindControl("ChkSel"), HtmlInputCheckBox)
+            If chkSel.Checked = True Then
                 allocatdfor = CType(rptBedList.Items(i).FindControl("hidlblallocatedfor"), HtmlInputHidden).Value.Trim
                 Dim strGetByStander As String = "By Stander"
                 Dim bystandercountPBed As Integer
