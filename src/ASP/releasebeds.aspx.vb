@@ -75,7 +75,7 @@ Partial Class ns_releasebeds
             If count <= 5 Then
                 trpagenumber.Visible = False
             End If
-            recordcount = CInt(count)
+            recordcount = count
             '''Retrieving 5 records at one time from database
             CurrentPageIndex = 0
             start = CurrentPageIndex
@@ -102,8 +102,8 @@ Partial Class ns_releasebeds
         ObjRoomMaster = New DatamateFx40.Mediware.CAS.Domain.RoomMaster
         Dim CurDtTime As DateTime
         ' The date part comes from the server call and the time part from this machine's clock.
-        ' Both string round-trips follow the current culture.
-        CurDtTime = CDate(CDate(objCAScommon.CurrentServerDate()) & " " & Date.Now.ToString("HH:mm:ss")).ToString
+        ' The joined string is read in the current culture.
+        CurDtTime = CDate(CDate(objCAScommon.CurrentServerDate()) & " " & Date.Now.ToString("HH:mm:ss"))
         ' The status is built in two calls, step 1 then step 2, and NextOccStatus is read only
         ' after both.
         ObjRoomMaster.StepByStep = True
